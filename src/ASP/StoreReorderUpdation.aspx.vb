@@ -8,6 +8,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class pharmacystore_storereorderupdation_aspx
         Inherits Global.PharmacyStore_StoreReorderUpdation
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
 
