@@ -15,6 +15,10 @@ FCGI=127.0.0.1:9000
 AS_PG=()
 [ "$(id -u)" = 0 ] && AS_PG=(runuser -u postgres --)
 
+pgbin() {
+    ls -d /usr/lib/postgresql/*/bin | sort -V | tail -1
+}
+
 install() {
     local missing=()
     for p in mono-devel mono-fastcgi-server4 nginx-light postgresql curl; do
@@ -37,7 +41,7 @@ build() {
 
 database() {
     local bin
-    bin=$(ls -d /usr/lib/postgresql/*/bin | sort -V | tail -1)
+    bin=$(pgbin)
     mkdir -p "$RUN"
     if [ ! -f "$PGDATA/PG_VERSION" ]; then
         mkdir -p "$PGDATA"
@@ -100,7 +104,7 @@ stop() {
     [ -f "$RUN/fastcgi.pid" ] && kill "$(cat "$RUN/fastcgi.pid")" 2>/dev/null || true
     rm -f "$RUN/fastcgi.pid"
     if [ -f "$PGDATA/postmaster.pid" ]; then
-        "${AS_PG[@]}" "$(ls -d /usr/lib/postgresql/*/bin | sort -V | tail -1)/pg_ctl" -D "$PGDATA" -w stop >/dev/null || true
+        "${AS_PG[@]}" "$(pgbin)/pg_ctl" -D "$PGDATA" -w stop >/dev/null || true
     fi
 }
 
