@@ -236,6 +236,7 @@ Public Class PharmacyStore_StoreReorderUpdation
                 Exit Sub
             End If
         Catch ex As Exception
+            _scriptFun.RunScript(Me, "ShowError('Error','Faild to save data !')", False)
             _scriptFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
 
@@ -430,10 +431,10 @@ Public Class PharmacyStore_StoreReorderUpdation
 
                     ' Per row, a blank field counts as 0 in every comparison and in the saved
                     ' value. IIf evaluates both arms, but both are plain control reads. Text that
-                    ' is not a number makes Integer.Parse throw. The catch below only logs it, so
-                    ' the save is abandoned with no message.
+                    ' is not a number makes Integer.Parse throw. The catch below then shows the save
+                    ' failure message and logs it.
                     If Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtMinStock"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtMinStock"), System.Web.UI.HtmlControls.HtmlInputText).Value)) > Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Value)) Then
-                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text & ") Maximum stock must be greater than minimum stock')", False)
+                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & HttpUtility.JavaScriptStringEncode(DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text) & ") Maximum stock must be greater than minimum stock')", False)
                         DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Focus()
                         Exit Sub
                     End If
@@ -443,47 +444,47 @@ Public Class PharmacyStore_StoreReorderUpdation
                     ' compared with its reorder levels. The first failing row and rule sets focus
                     ' and exits.
                     If Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Value)) < Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMin"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMin"), System.Web.UI.HtmlControls.HtmlInputText).Value)) Then
-                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text & ") Maximum stock must not be less than minimum reorder level')", False)
+                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & HttpUtility.JavaScriptStringEncode(DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text) & ") Maximum stock must not be less than minimum reorder level')", False)
                         DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Focus()
                         Exit Sub
                     End If
 
                     If Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Value)) < Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMedium"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMedium"), System.Web.UI.HtmlControls.HtmlInputText).Value)) Then
 
-                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text & ") Maximum stock must not be less than medium reorder level')", False)
+                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & HttpUtility.JavaScriptStringEncode(DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text) & ") Maximum stock must not be less than medium reorder level')", False)
                         DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Focus()
                         Exit Sub
                     End If
 
                     If Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Value)) < Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMax"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMax"), System.Web.UI.HtmlControls.HtmlInputText).Value)) Then
 
-                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text & ") Maximum stock must not be less than maximum reorder level')", False)
+                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & HttpUtility.JavaScriptStringEncode(DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text) & ") Maximum stock must not be less than maximum reorder level')", False)
                         DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Focus()
                         Exit Sub
                     End If
 
                     If Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMin"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMin"), System.Web.UI.HtmlControls.HtmlInputText).Value)) > Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMedium"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMedium"), System.Web.UI.HtmlControls.HtmlInputText).Value)) Then
-                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text & ") Minimum reorder level must not be greater than medium reorder level')", False)
+                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & HttpUtility.JavaScriptStringEncode(DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text) & ") Minimum reorder level must not be greater than medium reorder level')", False)
                         DirectCast(.Items(_Cnt).FindControl("txtReorderMin"), System.Web.UI.HtmlControls.HtmlInputText).Focus()
                         Exit Sub
                     End If
 
                     If Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMin"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMin"), System.Web.UI.HtmlControls.HtmlInputText).Value)) > Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMax"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMax"), System.Web.UI.HtmlControls.HtmlInputText).Value)) Then
-                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text & ") Minimum reorder level must not be greater than maximum reorder level')", False)
+                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & HttpUtility.JavaScriptStringEncode(DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text) & ") Minimum reorder level must not be greater than maximum reorder level')", False)
                         DirectCast(.Items(_Cnt).FindControl("txtReorderMin"), System.Web.UI.HtmlControls.HtmlInputText).Focus()
                         Exit Sub
                     End If
 
 
                     If Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMedium"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMedium"), System.Web.UI.HtmlControls.HtmlInputText).Value)) < Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMin"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMin"), System.Web.UI.HtmlControls.HtmlInputText).Value)) Then
-                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text & ") Medium  reorder level must be greater than minimum reorder level')", False)
+                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & HttpUtility.JavaScriptStringEncode(DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text) & ") Medium  reorder level must be greater than minimum reorder level')", False)
                         DirectCast(.Items(_Cnt).FindControl("txtReorderMedium"), System.Web.UI.HtmlControls.HtmlInputText).Focus()
                         Exit Sub
                     End If
 
 
                     If Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMedium"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMedium"), System.Web.UI.HtmlControls.HtmlInputText).Value)) > Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMax"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMax"), System.Web.UI.HtmlControls.HtmlInputText).Value)) Then
-                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text & ") Maximum reorder level must be greater than medium reorder level')", False)
+                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & HttpUtility.JavaScriptStringEncode(DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text) & ") Maximum reorder level must be greater than medium reorder level')", False)
                         DirectCast(.Items(_Cnt).FindControl("txtReorderMax"), System.Web.UI.HtmlControls.HtmlInputText).Focus()
                         Exit Sub
                     End If
@@ -491,13 +492,13 @@ Public Class PharmacyStore_StoreReorderUpdation
                     ' This repeats the medium-versus-max comparison above with the sides swapped.
                     ' It can only fire when that check would already have exited.
                     If Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMax"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMax"), System.Web.UI.HtmlControls.HtmlInputText).Value)) < Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMedium"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMedium"), System.Web.UI.HtmlControls.HtmlInputText).Value)) Then
-                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text & ") Maximum reorder level must be greater than medium reorder level')", False)
+                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & HttpUtility.JavaScriptStringEncode(DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text) & ") Maximum reorder level must be greater than medium reorder level')", False)
                         DirectCast(.Items(_Cnt).FindControl("txtReorderMax"), System.Web.UI.HtmlControls.HtmlInputText).Focus()
                         Exit Sub
                     End If
 
                     If Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtReorderMax"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtReorderMax"), System.Web.UI.HtmlControls.HtmlInputText).Value)) > Integer.Parse(IIf(DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Value = "", 0, DirectCast(.Items(_Cnt).FindControl("txtMaxStock"), System.Web.UI.HtmlControls.HtmlInputText).Value)) Then
-                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text & ") Maximum reorder level must not be greater than maximum stock')", False)
+                        _genFun.RunScript(Me, "ShowError('Warning','(Item-" & HttpUtility.JavaScriptStringEncode(DirectCast(.Items(_Cnt).FindControl("lblItem"), System.Web.UI.WebControls.Label).Text) & ") Maximum reorder level must not be greater than maximum stock')", False)
                         DirectCast(.Items(_Cnt).FindControl("txtReorderMax"), System.Web.UI.HtmlControls.HtmlInputText).Focus()
                         Exit Sub
                     End If
@@ -550,6 +551,7 @@ Public Class PharmacyStore_StoreReorderUpdation
         Catch ex As Exception
 
             Dim _genFun As New GenFunction
+            _genFun.RunScript(Me, "ShowError('Error','Faild to save data !')", False)
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
