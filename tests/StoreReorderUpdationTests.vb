@@ -7,6 +7,7 @@ Public Class StoreReorderUpdationTests
     Private Const Category As String = "T'Q"
     Private Const FromDate As String = "01/03/2026"
     Private Const ToDate As String = "10/03/2026"
+    Private Shared ReadOnly DayFields As String() = {"txtMinDays", "txtMaxDays", "txtReOrderMin", "txtReOrderMedium", "txtReOrderMax"}
 
     Public Sub New()
         Db.Execute("INSERT INTO med_category VALUES (@p0, 'Test Category') ON CONFLICT DO NOTHING", Category)
@@ -35,9 +36,8 @@ Public Class StoreReorderUpdationTests
         Dim _page = PageClient.SignIn(counter)
         _page.Fields("txtFromDate") = FromDate
         _page.Fields("txtToDate") = ToDate
-        Dim _names = {"txtMinDays", "txtMaxDays", "txtReOrderMin", "txtReOrderMedium", "txtReOrderMax"}
         For _i As Integer = 0 To days.Length - 1
-            _page.Fields(_names(_i)) = days(_i)
+            _page.Fields(DayFields(_i)) = days(_i)
         Next
         _page.Tick(Category)
         Return _page
@@ -54,7 +54,7 @@ Public Class StoreReorderUpdationTests
             Assert.Contains(WebUtility.HtmlEncode(_description), _page.Html)
         Next
         Dim _today = Date.Today.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture)
-        Assert.Equal({_today, _today, "5", "30", "7", "10", "15"}, {"txtFromDate", "txtToDate", "txtMinDays", "txtMaxDays", "txtReOrderMin", "txtReOrderMedium", "txtReOrderMax"}.Select(Function(f) _page.Fields(f)))
+        Assert.Equal({_today, _today, "5", "30", "7", "10", "15"}, {"txtFromDate", "txtToDate"}.Concat(DayFields).Select(Function(f) _page.Fields(f)))
 
         ' A counter with no saved parameters gets blank day fields.
         Assert.Equal("", PageClient.SignIn(Fresh("TBLANK")).Fields("txtReOrderMax"))
@@ -164,7 +164,7 @@ Public Class StoreReorderUpdationTests
     <Fact>
     Public Sub NoCategoryTickedWarns()
         Dim _page = PageClient.SignIn(Fresh("TNOCAT"))
-        Array.ForEach({"txtMinDays", "txtMaxDays", "txtReOrderMin", "txtReOrderMedium", "txtReOrderMax"}, Sub(f) _page.Fields(f) = "5")
+        Array.ForEach(DayFields, Sub(f) _page.Fields(f) = "5")
         _page.Click("btnShow")
         Assert.Equal({"Warning: Please select a category"}, _page.Messages)
 
