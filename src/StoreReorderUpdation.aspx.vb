@@ -585,7 +585,7 @@ Public Class PharmacyStore_StoreReorderUpdation
     ''' Returns an empty string for DBNull, otherwise the value formatted as dd/MM/yyyy. On a
     ''' formatting failure it logs and returns an empty string.
     ''' </summary>
-    Protected Function GetIntegerValue(ByVal ObjDate As Object) As String
+    Protected Function GetDateValue(ByVal ObjDate As Object) As String
         Try
 
             If IsDBNull(ObjDate) Then
