@@ -48,7 +48,6 @@ Public Class PharmacyStore_StoreReorderUpdation
     Protected WithEvents UpdatePanel1 As Global.System.Web.UI.UpdatePanel
     Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
 
-    Dim _DtList As New DataTable
     Dim _genFun As New GenFunction
     Private _PharmacyStoreBLL As New PharmacyStoreBLL
 
@@ -67,8 +66,8 @@ Public Class PharmacyStore_StoreReorderUpdation
 
                 ' Both dates default to today as dd/MM/yyyy text. The same strings are later
                 ' passed unchanged to the BLL and copied into the labels.
-                Me.txtFromDate.Value = New GenFunction().GetDateString(DateTime.Now, "dd/MM/yyyy")
-                Me.txtToDate.Value = New GenFunction().GetDateString(DateTime.Now, "dd/MM/yyyy")
+                Me.txtFromDate.Value = _genFun.GetDateString(DateTime.Now, "dd/MM/yyyy")
+                Me.txtToDate.Value = _genFun.GetDateString(DateTime.Now, "dd/MM/yyyy")
                 ' The first load always starts on the selection panel.
                 Me.divReorderUpdationEntry.Visible = False
                 Me.divReorderUpdation.Visible = True
@@ -85,8 +84,6 @@ Public Class PharmacyStore_StoreReorderUpdation
                 btnSetRlevel.Attributes.Add("onclick", "javascript:SetConfirm();")
             End If
         Catch ex As Exception
-            Dim _genFun As New GenFunction
-
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
@@ -94,7 +91,7 @@ Public Class PharmacyStore_StoreReorderUpdation
 
     Private Sub GetReOrderParams()
 
-        Dim _DsReorder As New DataTable
+        Dim _DsReorder As DataTable
 
         Try
             ' Only the first row is read. Any further rows for the counter are ignored.
@@ -113,7 +110,7 @@ Public Class PharmacyStore_StoreReorderUpdation
 
     Private Sub FillCategory()
 
-        Dim _ds As New DataTable
+        Dim _ds As DataTable
         Dim _bll As New MedicineBLL
         Try
             _ds = _bll.GetMedCategory("")
@@ -132,7 +129,7 @@ Public Class PharmacyStore_StoreReorderUpdation
     ''' Return on those paths, so VB returns Nothing.
     ''' </summary>
     Public Function LoadRack() As DataTable
-        Dim _DtList As New DataTable
+        Dim _DtList As DataTable
         Dim _BLL As New MedicineBLL
         Try
             _DtList = _BLL.GetRackList()
@@ -156,7 +153,6 @@ Public Class PharmacyStore_StoreReorderUpdation
     ''' </summary>
     Protected Sub btnSetRlevel_Click(sender As Object, e As EventArgs) Handles btnSetRlevel.Click
 
-        Dim _scriptFun As New GenFunction
         Dim _ObjList As New List(Of ReOrderUpdationStoreDTO)
 
         ' A hidConfirm value of "0" ends the handler before any category is read or any level is
@@ -184,13 +180,12 @@ Public Class PharmacyStore_StoreReorderUpdation
 
             If _CatList <> "" Then
 
-                Dim _DtResult As New DataTable
-                _DtResult = New PharmacyStoreBLL().GetItemsByCategoryForReOrderUpdateAsZero(Session("StoreCounter"), _CatList, Me.txtFromDate.Value, Me.txtToDate.Value)
+                Dim _DtResult As DataTable = _PharmacyStoreBLL.GetItemsByCategoryForReOrderUpdateAsZero(Session("StoreCounter"), _CatList, Me.txtFromDate.Value, Me.txtToDate.Value)
 
                 If _DtResult.Rows.Count > 0 Then
 
                     If _DtResult Is Nothing Then
-                        _scriptFun.RunScript(Me, "ShowError('Warning','No records found for these values');", False)
+                        _genFun.RunScript(Me, "ShowError('Warning','No records found for these values');", False)
                         hidFocus.Value = "input[aria-controls=tblCategory]"
                         Exit Sub
                     End If
@@ -205,39 +200,38 @@ Public Class PharmacyStore_StoreReorderUpdation
                         _ObjList.Add(_objReOrderStore)
 
                     Next
-                    Dim _Result = New Object()
-                    _Result = New PharmacyStoreBLL().SaveReOrderUpdationAsZero(_ObjList, Session("StoreCounter"))
+                    Dim _Result As Object = _PharmacyStoreBLL.SaveReOrderUpdationAsZero(_ObjList, Session("StoreCounter"))
 
                     ' Only a Boolean result produces a message. Any other result type ends the
                     ' handler silently.
                     If TypeOf _Result Is Boolean Then
                         If _Result = True Then
-                            _scriptFun.RunScript(Me, "ShowError('Info','Data saved successfully ')", False)
+                            _genFun.RunScript(Me, "ShowError('Info','Data saved successfully ')", False)
                             ' hidFocus holds a selector string that the page uses to place focus
                             ' after the postback.
                             hidFocus.Value = "input[aria-controls=tblCategory]"
                         Else
-                            _scriptFun.RunScript(Me, "ShowError('Error','Faild to save data !')", False)
+                            _genFun.RunScript(Me, "ShowError('Error','Faild to save data !')", False)
                         End If
 
                     End If
                 Else
 
-                    _scriptFun.RunScript(Me, "ShowError('Warning','No records found for these values');", False)
+                    _genFun.RunScript(Me, "ShowError('Warning','No records found for these values');", False)
                     hidFocus.Value = "input[aria-controls=tblCategory]"
                     Exit Sub
                 End If
 
                 Exit Sub
             Else
-                _scriptFun.RunScript(Me, "ShowError('Warning','Please select a category');", False)
+                _genFun.RunScript(Me, "ShowError('Warning','Please select a category');", False)
                 ' This selector targets the first category checkbox.
                 hidFocus.Value = "#rptCategory_chkRoWSelect_0"
                 Exit Sub
             End If
         Catch ex As Exception
-            _scriptFun.RunScript(Me, "ShowError('Error','Faild to save data !')", False)
-            _scriptFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Error','Faild to save data !')", False)
+            _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
 
     End Sub
@@ -356,10 +350,9 @@ Public Class PharmacyStore_StoreReorderUpdation
 
             If _CatList <> "" Then
 
-                Dim _DtResult As New DataTable
                 ' The day values are passed as the raw text already checked above. The BLL
                 ' receives them in the order max, min, reorder max, medium, min.
-                _DtResult = New PharmacyStoreBLL().GetItemsByCategoryForReOrderUpdate(Session("StoreCounter"), _CatList, Me.txtFromDate.Value, Me.txtToDate.Value, txtMaxDays.Text, txtMinDays.Text, txtReOrderMax.Text, txtReOrderMedium.Text, txtReOrderMin.Text)
+                Dim _DtResult As DataTable = _PharmacyStoreBLL.GetItemsByCategoryForReOrderUpdate(Session("StoreCounter"), _CatList, Me.txtFromDate.Value, Me.txtToDate.Value, txtMaxDays.Text, txtMinDays.Text, txtReOrderMax.Text, txtReOrderMedium.Text, txtReOrderMin.Text)
                 If _DtResult.Rows.Count > 0 Then
 
                     If _DtResult Is Nothing Then
@@ -417,7 +410,6 @@ Public Class PharmacyStore_StoreReorderUpdation
     ''' </summary>
     Protected Sub btSave_Click(sender As Object, e As EventArgs) Handles btSave.Click
 
-        Dim _BLL As New PharmacyStoreBLL
         Dim _objReOrderStore As ReOrderUpdationStoreDTO
         Dim _objReOrderStoreList As New List(Of ReOrderUpdationStoreDTO)
         Dim Cmbrack As DropDownList
@@ -529,8 +521,7 @@ Public Class PharmacyStore_StoreReorderUpdation
 
             End With
 
-            Dim _Result = New Object()
-            _Result = New PharmacyStoreBLL().SaveReOrderUpdation(_objReOrderStoreList, Session("StoreCounter"))
+            Dim _Result As Object = _PharmacyStoreBLL.SaveReOrderUpdation(_objReOrderStoreList, Session("StoreCounter"))
 
             ' As in btnSetRlevel_Click, only a Boolean result produces feedback. On success the
             ' page returns to the selection panel. On failure the entry panel stays open with the
@@ -550,7 +541,6 @@ Public Class PharmacyStore_StoreReorderUpdation
 
         Catch ex As Exception
 
-            Dim _genFun As New GenFunction
             _genFun.RunScript(Me, "ShowError('Error','Faild to save data !')", False)
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
@@ -591,8 +581,7 @@ Public Class PharmacyStore_StoreReorderUpdation
             If IsDBNull(ObjDate) Then
                 Return ""
             Else
-                Dim _dateFun As New GenFunction
-                Return _dateFun.GetDateString(ObjDate, "dd/MM/yyyy")
+                Return _genFun.GetDateString(ObjDate, "dd/MM/yyyy")
             End If
 
         Catch ex As Exception
